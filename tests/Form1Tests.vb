@@ -1,0 +1,62 @@
+' Form1 as the program shows it, with romaja.mdb in the current folder.
+Public Class Form1Tests
+    Implements IDisposable
+    Private ReadOnly form As Form1
+
+    Public Sub New()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        form = New Form1
+        form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub WordByWordSpellsTableSyllablesAndKeepsTheRest()
+        form.hangeul_input.Text = "김치 안녕, 서울" & vbLf & "쀍"
+        form.convert_button.PerformClick()
+        Assert.Equal("kimchi annyeong, seoul" & vbLf & "쀍", form.konglish_output.Text)
+
+        form.showhyphens.Checked = True
+        Assert.Equal("kim-chi an-nyeong-, seo-ul-" & vbLf & "쀍", form.konglish_output.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EachModeReconvertsToItsReading()
+        form.hangeul_input.Text = "김치"
+        form.vmode.SelectedIndex = 1
+        Assert.Equal("gimchi", form.konglish_output.Text)
+        form.vmode.SelectedIndex = 2
+        Assert.Equal("kimch'i", form.konglish_output.Text)
+        form.vmode.SelectedIndex = 3
+        Assert.Equal("cimchi", form.konglish_output.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EmptyInputLeavesTheOutput()
+        form.konglish_output.Text = "kimchi"
+        form.convert_button.PerformClick()
+        Assert.Equal("kimchi", form.konglish_output.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ContextMenusClearAndDelete()
+        For Each pair As Tuple(Of ContextMenu, TextBoxBase) In {Tuple.Create(form.hangeul_field, CType(form.hangeul_input, TextBoxBase)), Tuple.Create(form.konglish_field, CType(form.konglish_output, TextBoxBase))}
+            pair.Item2.Text = "서울"
+            Click(pair.Item1, "Clear All")
+            Assert.Equal("", pair.Item2.Text)
+            pair.Item2.Text = "서울"
+            Click(pair.Item1, "Select All")
+            Click(pair.Item1, "Delete")
+            Assert.Equal("", pair.Item2.Text)
+        Next
+    End Sub
+
+    Private Shared Sub Click(ByVal menu As ContextMenu, ByVal text As String)
+        For Each item As MenuItem In menu.MenuItems
+            If item.Text = text Then item.PerformClick()
+        Next
+    End Sub
+End Class

@@ -26,6 +26,7 @@ Public Class Form1
     Public Pub_mHyphens As Boolean
     Public Pub_mMode As String
     Public Pub_mHanArray As ArrayList
+    Public Pub_Error As Exception
 
 	Private Sub about_button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles about_button.Click
 		Dim f As New Form2
@@ -179,6 +180,7 @@ Public Class Form1
         Try
             ' Cleared first so that a run that fails does not show the previous output.
             Pub_Konglish_Str = String.Empty
+            Pub_Error = Nothing
 
             Pub_kInput = hangeul_input.Text.ToString
             Pub_mHyphens = mCall
@@ -197,7 +199,7 @@ Public Class Form1
                 ' The column name comes only from the fixed mrsMode array, and the syllables go in
                 ' as parameters.
                 Pub_mmSQL = "SELECT ko_char, " & mrsMode(mode) & " AS trans FROM romaja WHERE ko_char IN (" & strhanlist & ")"
-                ' Join blocks the UI thread until the worker has set Pub_Konglish_Str.
+                ' Join blocks the UI thread until the worker has set Pub_Konglish_Str or Pub_Error.
                 Dim Thread As New System.Threading.Thread(AddressOf ShowOleRS)
                 Thread.Start()
                 Thread.Join()
@@ -208,6 +210,7 @@ Public Class Form1
                 objThread.Join()
             End If
 
+            If Pub_Error IsNot Nothing Then Throw Pub_Error
             konglish_output.Text = Pub_Konglish_Str
         Catch ex As Exception
             MsgBox("Can't convert!")
@@ -243,8 +246,8 @@ Public Class Form1
 
                     Dim bFound As Integer = objList.BinarySearch(szChar, New CaseInsensitiveComparer)
 
-                    If bHangeul And bFound < 1 Then
-                        objList.Add(szChar)
+                    If bHangeul And bFound < 0 Then
+                        objList.Insert(Not bFound, szChar)
 
                     End If
                 Catch ex As ArgumentException
@@ -275,7 +278,12 @@ Public Class Form1
             objCmdThread.Parameters.AddWithValue("?", szHan)
         Next
         objCmdThread.CommandTimeout = 30 ' timeout in secs
-        objRS = objCmdThread.ExecuteReader
+        Try
+            objRS = objCmdThread.ExecuteReader
+        Catch ex As Exception
+            Pub_Error = ex
+            Exit Sub
+        End Try
 
 		Dim strCharTerm As String = String.Empty
 
@@ -291,7 +299,8 @@ Public Class Form1
                 ' distinct syllable needs only one row.
                 kInput = kInput.Replace(strHanWord, strRomWord)
 			End While
-		Catch
+		Catch ex As Exception
+			Pub_Error = ex
 		Finally
 			' The reader is closed in every case because the next conversion reuses the same
 			' connection.

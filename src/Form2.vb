@@ -48,6 +48,6 @@ Public Class Form2
 
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Replaces the designer text with the version from the assembly attributes.
-        Label1.Text = "Hangeul2Konglish " & Application.ProductVersion
+        Label2.Text = "Version: " & Application.ProductVersion
     End Sub
 End Class

@@ -54,6 +54,33 @@ Public Class Form1Tests
         Next
     End Sub
 
+    <Fact>
+    Public Sub FailedQueryShowsTheErrorAndClearsTheOutput()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(folder)
+        ' An empty file is an SQLite database with no tables, so the query finds no romaja table.
+        IO.File.WriteAllBytes(IO.Path.Combine(folder, "romaja.mdb"), New Byte() {})
+        Environment.CurrentDirectory = folder
+        Dim tableless As New Form1
+        tableless.Show()
+        tableless.hangeul_input.Text = "김치"
+        tableless.konglish_output.Text = "kimchi"
+        Dim dialogs As Integer
+        Using closer As New Windows.Forms.Timer With {.Interval = 200}
+            AddHandler closer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                            If TypeOf open IsNot Form1 Then dialogs += 1 : open.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            tableless.convert_button.PerformClick()
+        End Using
+        Assert.Equal(1, dialogs)
+        Assert.Equal("", tableless.konglish_output.Text)
+        tableless.Close()
+        IO.Directory.Delete(folder, True)
+    End Sub
+
     Private Shared Sub Click(ByVal menu As ContextMenu, ByVal text As String)
         For Each item As MenuItem In menu.MenuItems
             If item.Text = text Then item.PerformClick()

@@ -61,7 +61,7 @@ Public Class Form2Tests
     Public Sub ShowsTheProgramsProductVersion()
         Using about As New Form2
             about.Show()
-            Assert.Equal("Hangeul2Konglish 1.0.0", about.Label1.Text)
+            Assert.Equal("Version: 1.0.0", about.Label2.Text)
         End Using
     End Sub
 End Class

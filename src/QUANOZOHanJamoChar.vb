@@ -20,12 +20,10 @@ Public Class QUANOZOHanJamoChar
         ' vowels times 28 tails. For example, 54620 gives offset 10588, tail 4, vowel 1 and lead
         ' 19, so the revised reading is "h" + "a" + "n".
         Dim Tail As Double = (JamoCodePoint - 44032) Mod 28
-        Tail = CInt(Fix(Tail))
         ' Subtracting the tail leaves a multiple of 28, so the division below is exact.
         Dim Vowel As Double = ((JamoCodePoint - 44032) - Tail) Mod 588
         Vowel = Vowel / 28
         Vowel = 1 + Vowel
-        Vowel = CInt(Fix(Vowel))
         Dim Lead As Double = 1 + CInt(Fix((JamoCodePoint - 44032) / 588))
         m_Lead = CInt(Lead)
         m_Tail = CInt(Tail)

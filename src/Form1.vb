@@ -182,11 +182,11 @@ Public Class Form1
             Pub_Konglish_Str = String.Empty
             Pub_Error = Nothing
 
-            Pub_kInput = hangeul_input.Text.ToString
+            Pub_kInput = hangeul_input.Text
             Pub_mHyphens = mCall
             Pub_mMode = mrsMode(mode)
 
-            Dim objList As ArrayList = Create_Empty_Hangeul_WordList(hangeul_input.Text.ToString)
+            Dim objList As ArrayList = Create_Empty_Hangeul_WordList(hangeul_input.Text)
 
             If mode = 0 Then
                 Dim strhanlist As String = "''"
